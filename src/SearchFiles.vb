@@ -52,9 +52,9 @@ Module SearchFiles
                 End If
 
                 ' Steps Dir1 back up to the parent, because the recursive calls share it with the
-                ' caller's loop.
+                ' caller's loop. A folder named as "/media/usb" has no "\" to step back to.
                 RootLen = Len(MainFrm.Dir1.Path)
-                Do While Not Mid(MainFrm.Dir1.Path, RootLen, 1) = "\"
+                Do While Not Mid(MainFrm.Dir1.Path, RootLen, 1) Like "[\/]"
                     RootLen = RootLen - 1
                 Loop
                 MainFrm.Dir1.Path = VB.Mid(MainFrm.Dir1.Path, 1, RootLen)
