@@ -70,7 +70,6 @@ Public Class FormsTests
             Assert.True(config.Visible)
             Assert.Equal("Waiting for backup folder selection", main.Label1.Text)
             Assert.Equal(0, main.CopyList.Items.Count)
-            config.Hide()
         Next
     End Sub
 
@@ -88,7 +87,6 @@ Public Class FormsTests
         config = NewConfig()
         config.Show()
         Assert.True(config.RadioButton1.Checked)
-        config.Hide()
     End Sub
 
     <Fact>
@@ -101,7 +99,6 @@ Public Class FormsTests
         config.Button2.PerformClick()
 
         Assert.Equal(Path.GetTempPath().TrimEnd("/"c), config.TextBox1.Text)
-        config.Hide()
     End Sub
 
     <Fact>
@@ -115,7 +112,6 @@ Public Class FormsTests
 
         config.RadioButton1.PerformClick()
         Assert.All(listControls, Sub(control) Assert.False(control.Enabled))
-        config.Hide()
     End Sub
 
     <Fact>
@@ -133,7 +129,6 @@ Public Class FormsTests
         config.CheckBox4.Checked = False
         Assert.DoesNotContain(".mp3", list)
         Assert.Contains(".avi", list)
-        config.Hide()
     End Sub
 
     <Fact>
@@ -162,7 +157,6 @@ Public Class FormsTests
         config.Copylist.SelectedIndex = 0
         config.Button4.PerformClick()
         Assert.Empty(config.Copylist.Items)
-        config.Hide()
     End Sub
 
     <Fact>
@@ -214,7 +208,6 @@ Public Class FormsTests
 
         Raise(main.CmdSettings, "OnClick")
         Assert.True(config.Visible)
-        config.Hide()
 
         Dim before As Image = main.CmdSettings.Image
         Raise(main.CmdSettings, "OnMouseHover")
