@@ -17,6 +17,14 @@ Public Class FormsTests
         Return TakeOffEnd(Forms.Config)
     End Function
 
+    ' Saves Folder and the extension list, then opens a fresh settings window, which loads them.
+    Private Shared Function OpenConfig(ByVal Folder As String, ByVal Extentions As String) As Config
+        BackupTests.SaveSettings(Folder, Extentions)
+        Dim config As Config = NewConfig()
+        config.Show()
+        Return config
+    End Function
+
     Private Shared Function TakeOffEnd(ByVal Window As Config) As Config
         RemoveHandler Window.Disposed, [Delegate].CreateDelegate(GetType(EventHandler), Window, "Config_Disposed")
         Return Window
@@ -75,24 +83,19 @@ Public Class FormsTests
 
     <Fact>
     Public Sub TheSettingsWindowShowsTheSavedFolderAndList()
-        BackupTests.SaveSettings("/backup", ".xyz,.gif,.img,.jpe,.jpeg,.jpg,.png,.tif,.tiff,.bmp,")
-        Dim config As Config = NewConfig()
-        config.Show()
+        Dim config As Config = OpenConfig("/backup", ".xyz,.gif,.img,.jpe,.jpeg,.jpg,.png,.tif,.tiff,.bmp,")
         Assert.Equal("/backup", config.TextBox1.Text)
         Assert.True(config.RadioButton2.Checked)
         Assert.Equal({False, False, True, False}, {config.CheckBox1.Checked, config.CheckBox2.Checked, config.CheckBox3.Checked, config.CheckBox4.Checked})
         Assert.Contains(".xyz", config.Copylist.Items.Cast(Of String))
 
-        BackupTests.SaveSettings("/backup", "")
-        config = NewConfig()
-        config.Show()
+        config = OpenConfig("/backup", "")
         Assert.True(config.RadioButton1.Checked)
     End Sub
 
     <Fact>
     Public Sub BrowsePutsTheChosenFolderInTheFolderBox()
-        Dim config As Config = NewConfig()
-        config.Show()
+        Dim config As Config = OpenConfig("/backup", "")
         config.FolderBrowse.SelectedPath = Path.GetTempPath().TrimEnd("/"c)
         WhenDialogOpens(Sub(dialog) dialog.AcceptButton.PerformClick())
 
@@ -103,8 +106,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub AllFilesDisablesTheListAndSelectedEnablesIt()
-        Dim config As Config = NewConfig()
-        config.Show()
+        Dim config As Config = OpenConfig("/backup", "")
         Dim listControls As Control() = {config.CheckBox1, config.CheckBox2, config.CheckBox3, config.CheckBox4, config.Button3, config.Button4, config.Copylist}
 
         config.RadioButton2.PerformClick()
@@ -116,9 +118,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub AGroupBoxAddsItsExtensionsOnceAndRemovesThemWhenCleared()
-        BackupTests.SaveSettings("/backup", "")
-        Dim config As Config = NewConfig()
-        config.Show()
+        Dim config As Config = OpenConfig("/backup", "")
         Dim list As IEnumerable(Of String) = config.Copylist.Items.Cast(Of String)
 
         config.CheckBox2.Checked = True
@@ -133,9 +133,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub AddTakesOneDottedExtensionAndRemoveNeedsASelection()
-        BackupTests.SaveSettings("/backup", "")
-        Dim config As Config = NewConfig()
-        config.Show()
+        Dim config As Config = OpenConfig("/backup", "")
         config.RadioButton2.PerformClick()
         For Each typed As String In {"mp3", ".mp3"}
             WhenDialogOpens(Sub(box)
@@ -164,9 +162,7 @@ Public Class FormsTests
         Dim backup As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Dim main As MainFrm = NewMainFrm()
         For Each selected As Boolean In {False, True}
-            BackupTests.SaveSettings("", "")
-            Dim config As Config = NewConfig()
-            config.Show()
+            Dim config As Config = OpenConfig("", "")
             config.TextBox1.Text = backup
             config.Copylist.Items.Add(".dll")
             config.RadioButton2.Checked = selected
