@@ -31,9 +31,10 @@ Friend Class Config
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         FolderBrowse.Description = "Select a folder where you would like FlashBack to store your backed up files."
-        FolderBrowse.ShowDialog()
-        ' The dialog result is not checked, so SelectedPath is copied however the dialog closes.
-        TextBox1.Text = FolderBrowse.SelectedPath
+        ' Cancel leaves the folder box as it was.
+        If FolderBrowse.ShowDialog() = DialogResult.OK Then
+            TextBox1.Text = FolderBrowse.SelectedPath
+        End If
     End Sub
 
     ''' <summary>
@@ -118,6 +119,24 @@ Friend Class Config
 
         Dim CustomExten As String = ""
 
+        ' Only the group just cleared loses its extensions, and before the ticked groups add
+        ' theirs, so custom entries and extensions shared with a ticked group stay.
+        If sender Is CheckBox1 And CheckBox1.Checked = False Then
+            RemoveExten(OfficeType)
+        End If
+        
+        If sender Is CheckBox2 And CheckBox2.Checked = False Then
+            RemoveExten(MovieType)
+        End If
+        
+        If sender Is CheckBox3 And CheckBox3.Checked = False Then
+            RemoveExten(ImageType)
+        End If
+        
+        If sender Is CheckBox4 And CheckBox4.Checked = False Then
+            RemoveExten(AudioType)
+        End If
+
         If CheckBox1.Checked = True Then
             AddExten(OfficeType)
         End If
@@ -134,22 +153,6 @@ Friend Class Config
             AddExten(AudioType)
         End If
 
-        If CheckBox1.Checked = False Then
-            RemoveExten(OfficeType)
-        End If
-        
-        If CheckBox2.Checked = False Then
-            RemoveExten(MovieType)
-        End If
-        
-        If CheckBox3.Checked = False Then
-            RemoveExten(ImageType)
-        End If
-        
-        If CheckBox4.Checked = False Then
-            RemoveExten(AudioType)
-        End If
-
     End Sub
 
     Private Sub AddExten(ByVal NewExten As String)
@@ -158,8 +161,9 @@ Friend Class Config
         Dim a As Short
 
         For a = 0 To CShort(UBound(ArrList))
-            ' This check stops overlapping groups from adding the same extension twice.
-            If Copylist.Items.Contains(ArrList(a)) = False Then
+            ' This check skips the empty piece after a trailing comma and stops overlapping groups
+            ' from adding the same extension twice.
+            If ArrList(a) <> "" And Copylist.Items.Contains(ArrList(a)) = False Then
                 Copylist.Items.Add(ArrList(a))
             End If
         Next
@@ -181,9 +185,9 @@ Friend Class Config
         Dim NewExten As String
         NewExten = InputBox("Add the extention of the file you would like FlashBack to backup", "Add cutstom file extention")
         ' All dots are stripped and one is prefixed: "mp3" and ".mp3" become ".mp3", and "tar.gz"
-        ' becomes ".targz". Empty input or Cancel gives ".".
+        ' becomes ".targz". Empty input or Cancel adds nothing.
         NewExten = "." & NewExten.Replace(".", "")
-        AddExten(NewExten)
+        If NewExten <> "." Then AddExten(NewExten)
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click

@@ -76,8 +76,9 @@ Module Functions
             Exit Function
         End If
 
-        ' Gets a list of drives on the system.
-        sDrives = Space$(64)
+        ' Gets a list of drives on the system: room for all 26 roots such as "C:\" and the
+        ' closing null.
+        sDrives = Space$(105)
         GetLogicalDriveStrings(Len(sDrives), sDrives)
 
         ' Looks for the drive letter in the list.

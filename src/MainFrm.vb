@@ -34,9 +34,6 @@ Friend Class MainFrm
         'Loops through every file in the copylist listbox
         For f As Short = 0 To CopyList.Items.Count - 1 Step 1
 
-            'Displays file count in label2
-            Label2.Text = "Backed up file " & BackedUp & " of " & CopyList.Items.Count & "..."
-
             'Checks if directory exists, if not, it is created
             If Functions.FolderExists(GetLPath(VB6.GetItemString(CopyList, f))) = False Then
                 CreateTree(GetLPath(VB6.GetItemString(CopyList, f)))
@@ -54,6 +51,9 @@ Friend Class MainFrm
 
             'Adds 1 to backedup variable upon succesfuly file copy
             If ErrorTrap = False Then BackedUp = BackedUp + 1
+
+            'Displays file count in label2
+            Label2.Text = "Backed up file " & BackedUp & " of " & CopyList.Items.Count & "..."
 
             'Processes pending events so the labels are updated
             Application.DoEvents()

@@ -83,11 +83,12 @@ Public Class FormsTests
 
     <Fact>
     Public Sub TheSettingsWindowShowsTheSavedFolderAndList()
-        Dim config As Config = OpenConfig("/backup", ".xyz,.gif,.img,.jpe,.jpeg,.jpg,.png,.tif,.tiff,.bmp,")
+        ' ".mp3" is kept on its own, though its Audio group is not ticked.
+        Dim config As Config = OpenConfig("/backup", ".mp3,.gif,.img,.jpe,.jpeg,.jpg,.png,.tif,.tiff,.bmp,")
         Assert.Equal("/backup", config.TextBox1.Text)
         Assert.True(config.RadioButton2.Checked)
         Assert.Equal({False, False, True, False}, {config.CheckBox1.Checked, config.CheckBox2.Checked, config.CheckBox3.Checked, config.CheckBox4.Checked})
-        Assert.Contains(".xyz", config.Copylist.Items.Cast(Of String))
+        Assert.Contains(".mp3", config.Copylist.Items.Cast(Of String))
 
         config = OpenConfig("/backup", "")
         Assert.True(config.RadioButton1.Checked)
@@ -122,13 +123,14 @@ Public Class FormsTests
         Dim list As IEnumerable(Of String) = config.Copylist.Items.Cast(Of String)
 
         config.CheckBox2.Checked = True
+        Assert.Contains(".asx", list)
         config.CheckBox4.Checked = True
         Assert.Contains(".avi", list)
         Assert.Single(list, ".asx")
 
         config.CheckBox4.Checked = False
         Assert.DoesNotContain(".mp3", list)
-        Assert.Contains(".avi", list)
+        Assert.Contains(".asx", list)
     End Sub
 
     <Fact>
