@@ -117,8 +117,6 @@ Friend Class Config
     End Sub
     Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged, CheckBox2.CheckedChanged, CheckBox3.CheckedChanged, CheckBox4.CheckedChanged
 
-        Dim CustomExten As String = ""
-
         ' Only the group just cleared loses its extensions, and before the ticked groups add
         ' theirs, so custom entries and extensions shared with a ticked group stay.
         If sender Is CheckBox1 And CheckBox1.Checked = False Then

@@ -38,8 +38,7 @@ Module Functions
 
     Function LName()
         Dim lpBuffer As New Compatibility.VB6.FixedLengthString(25)
-        Dim answer16 As Integer
-        answer16 = GetUserName(lpBuffer.Value, 25)
+        GetUserName(lpBuffer.Value, 25)
         ' The user name is cut at the first null character in the 25-character buffer.
         LName = Left(lpBuffer.Value, _
                   InStr(lpBuffer.Value, Chr(0)) - 1)
