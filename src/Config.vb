@@ -11,7 +11,7 @@ Friend Class Config
         Dim i As Short
         If (RadioButton2.Checked = True) Then
             ' The Short counter limits the list to 32767 entries.
-            For i = 0 To CShort(Copylist.Items.Count - 1)
+            For i = 0 To Copylist.Items.Count - 1
                 CustomCopy = CustomCopy & Copylist.Items(i) & ","
             Next
         End If
@@ -158,7 +158,7 @@ Friend Class Config
         Dim ArrList As Object = Split(NewExten, ",")
         Dim a As Short
 
-        For a = 0 To CShort(UBound(ArrList))
+        For a = 0 To UBound(ArrList)
             ' This check skips the empty piece after a trailing comma and stops overlapping groups
             ' from adding the same extension twice.
             If ArrList(a) <> "" And Copylist.Items.Contains(ArrList(a)) = False Then
@@ -172,7 +172,7 @@ Friend Class Config
         Dim ArrList As Object = Split(DelExten, ",")
         Dim a As Short
 
-        For a = 0 To CShort(UBound(ArrList))
+        For a = 0 To UBound(ArrList)
             If Copylist.Items.Contains(ArrList(a)) = True Then
                 Copylist.Items.RemoveAt(Copylist.Items.IndexOf(ArrList(a)))
             End If
